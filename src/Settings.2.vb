@@ -58,6 +58,14 @@ Partial Public Class Settings
         Windows.Forms.Application.DoEvents()
     End Sub
 
+    ''' <summary>
+    ''' Puts the pointer at x, y of the browser window.
+    ''' </summary>
+    Public Sub SetBrowserMouse(ByVal x As Int32, ByVal y As Int32)
+        SetCursorPos(BrowserFormLeft + x, BrowserFormTop + y)
+        Windows.Forms.Application.DoEvents()
+    End Sub
+
     Public Sub MausRauf()
         mouse_event(MOUSEEVENTF_LEFTUP, 0, 0, 0, 0)
         Windows.Forms.Application.DoEvents()

@@ -19,25 +19,6 @@ Partial Public Class Settings
 
     '   defaults
 
-    <System.Runtime.InteropServices.DllImportAttribute("user32", CharSet:=System.Runtime.InteropServices.CharSet.Auto)> _
-    Public Shared Function GetForegroundWindow() As System.IntPtr
-    End Function
-
-    <System.Runtime.InteropServices.DllImportAttribute("user32.dll", CallingConvention:=System.Runtime.InteropServices.CallingConvention.StdCall, CharSet:=System.Runtime.InteropServices.CharSet.Unicode)> _
-    Public Shared Function GetWindow(ByVal hwnd As System.IntPtr, ByVal wCmd As Integer) As System.IntPtr
-    End Function
-
-    <System.Runtime.InteropServices.DllImportAttribute("user32.dll", CallingConvention:=System.Runtime.InteropServices.CallingConvention.StdCall, CharSet:=System.Runtime.InteropServices.CharSet.Unicode)> _
-    Public Shared Function GetWindowText(ByVal hwnd As System.IntPtr, ByVal lpString As String, ByVal cch As Integer) As Integer
-    End Function
-    <System.Runtime.InteropServices.DllImportAttribute("user32.dll", CallingConvention:=System.Runtime.InteropServices.CallingConvention.StdCall, CharSet:=System.Runtime.InteropServices.CharSet.Unicode)> _
-    Public Shared Function GetWindowRect(ByVal hwnd As System.IntPtr, ByRef lpRect As System.Drawing.Rectangle) As Integer
-    End Function
-
-
-    <System.Runtime.InteropServices.DllImportAttribute("user32", CharSet:=System.Runtime.InteropServices.CharSet.Auto, CallingConvention:=System.Runtime.InteropServices.CallingConvention.StdCall)> _
-    Public Shared Sub SetForegroundWindow(ByVal hwnd As System.IntPtr)
-    End Sub
     Private Sub RegistrySave()
 
         RegCreate("SymeRio", ProgName) 'Existenztest

@@ -220,6 +220,9 @@ Partial Public Class Settings
                               ByVal dy As Integer,
                               ByVal cB As Integer,
                               ByVal dwEI As Integer)
+    Public Const MOUSEEVENTF_MOVE As Integer = &H1
+    Public Const MOUSEEVENTF_LEFTDOWN As Integer = &H2
+    Public Const MOUSEEVENTF_LEFTUP As Integer = &H4
     Public ScreenMap As Image
     Public MapPrefFk As Single                      'enthaelt den Faktor, mit dem die pref-Bildgroesse umgerechnet werden
     Public ExtHwnd As IntPtr

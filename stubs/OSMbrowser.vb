@@ -1,0 +1,103 @@
+' Stand-in for a web browser that shows the OpenStreetMap website, for running OSMgrabber where
+' there is no network. Its window title holds "OpenStreetMap". At the top an address box, below it
+' a one-colour strip, then the map area down to the window's bottom edge. The map is drawn from
+' world pixel coordinates (Web Mercator, 256 px for the world at zoom 0), with coloured blocks,
+' grid lines and labels, so one place always looks the same. A left-button drag pans it one pixel
+' per pixel, and the address always names the centre of the map area. A press in the address box
+' selects the whole address and puts it on the clipboard at once.
+' Command line: [address with #map=ZOOM/LAT/LON] [left top], the window is 900 x 800.
+Imports System.Globalization
+
+Public Class Browser
+    Inherits Form
+
+    Private WithEvents Adresse As New TextBox
+    Private WithEvents Karte As New PictureBox
+    Private zoom As Integer = 15
+    Private cx, cy As Long                       ' world pixel at the centre of the map area
+    Private ziehen As Boolean
+    Private zuletzt As Point
+
+    <STAThread>
+    Public Shared Sub Main(args As String())
+        Application.Run(New Browser(args))
+    End Sub
+
+    Public Sub New(args As String())
+        Dim lat As Double = 52.52, lon As Double = 13.405
+        Dim p As Integer = If(args.Length > 0, args(0).IndexOf("map="), -1)
+        If p >= 0 Then
+            Dim teil() As String = args(0).Substring(p + 4).Split("/"c, "&"c)
+            zoom = CInt(teil(0))
+            lat = Double.Parse(teil(1), CultureInfo.InvariantCulture)
+            lon = Double.Parse(teil(2), CultureInfo.InvariantCulture)
+        End If
+        Dim welt As Double = 256 * 2 ^ zoom
+        cx = Math.Round((lon + 180) / 360 * welt)
+        cy = Math.Round((1 - Math.Log(Math.Tan(lat * Math.PI / 180) + 1 / Math.Cos(lat * Math.PI / 180)) / Math.PI) / 2 * welt)
+
+        Text = "Karte - OpenStreetMap"
+        FormBorderStyle = FormBorderStyle.None
+        StartPosition = FormStartPosition.Manual
+        Location = If(args.Length > 2, New Point(CInt(args(1)), CInt(args(2))), New Point(600, 0))
+        ClientSize = New Size(900, 800)
+        BackColor = Color.White
+        Adresse.SetBounds(8, 62, 884, 26)
+        Dim streifen As New Panel With {.BackColor = Color.LightGray}
+        streifen.SetBounds(0, 96, 900, 8)
+        Karte.SetBounds(0, 104, 900, 696)
+        Controls.AddRange({Adresse, streifen, Karte})
+        Zeichne()
+    End Sub
+
+    ' The address of the centre of the map area, as the website writes it.
+    Private Sub Zeichne()
+        Dim welt As Double = 256 * 2 ^ zoom
+        Dim lon As Double = cx / welt * 360 - 180
+        Dim lat As Double = Math.Atan(Math.Sinh(Math.PI * (1 - 2 * cy / welt))) * 180 / Math.PI
+        Adresse.Text = "https://www.openstreetmap.org/#map=" & zoom & "/" &
+            lat.ToString("0.00000", CultureInfo.InvariantCulture) & "/" & lon.ToString("0.00000", CultureInfo.InvariantCulture)
+
+        Dim x0 As Long = cx - Karte.Width \ 2, y0 As Long = cy - Karte.Height \ 2
+        Dim bild As New Bitmap(Karte.Width, Karte.Height)
+        Using g As Graphics = Graphics.FromImage(bild), schrift As New Font("DejaVu Sans", 9, GraphicsUnit.Pixel)
+            For bx As Long = Math.Floor(x0 / 16) To Math.Floor((x0 + Karte.Width) / 16)
+                For by As Long = Math.Floor(y0 / 16) To Math.Floor((y0 + Karte.Height) / 16)
+                    Dim h As Long = ((bx * 73856093L) Xor (by * 19349663L)) And &HFFFFFFL
+                    Using b As New SolidBrush(Color.FromArgb(150 + (h And 63), 150 + ((h >> 6) And 63), 150 + ((h >> 12) And 63)))
+                        g.FillRectangle(b, CInt(bx * 16 - x0), CInt(by * 16 - y0), 16, 16)
+                    End Using
+                Next
+            Next
+            For gx As Long = Math.Floor(x0 / 128) * 128 To x0 + Karte.Width Step 128
+                g.DrawLine(Pens.DimGray, CInt(gx - x0), 0, CInt(gx - x0), Karte.Height)
+                For gy As Long = Math.Floor(y0 / 128) * 128 To y0 + Karte.Height Step 128
+                    g.DrawLine(Pens.DimGray, 0, CInt(gy - y0), Karte.Width, CInt(gy - y0))
+                    g.DrawString(gx \ 128 & "," & gy \ 128, schrift, Brushes.Black, CInt(gx - x0 + 3), CInt(gy - y0 + 3))
+                Next
+            Next
+        End Using
+        Dim alt As Image = Karte.Image
+        Karte.Image = bild
+        If alt IsNot Nothing Then alt.Dispose()
+    End Sub
+
+    Private Sub Karte_MouseDown(sender As Object, e As MouseEventArgs) Handles Karte.MouseDown
+        ziehen = (e.Button = MouseButtons.Left) : zuletzt = e.Location
+    End Sub
+
+    Private Sub Karte_MouseMove(sender As Object, e As MouseEventArgs) Handles Karte.MouseMove
+        If Not ziehen OrElse e.Location = zuletzt Then Exit Sub
+        cx -= e.X - zuletzt.X : cy -= e.Y - zuletzt.Y : zuletzt = e.Location
+        Zeichne()
+    End Sub
+
+    Private Sub Karte_MouseUp(sender As Object, e As MouseEventArgs) Handles Karte.MouseUp
+        ziehen = False
+    End Sub
+
+    Private Sub Adresse_MouseDown(sender As Object, e As MouseEventArgs) Handles Adresse.MouseDown
+        Adresse.SelectAll()
+        Clipboard.SetText(Adresse.Text)
+    End Sub
+End Class
