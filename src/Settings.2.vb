@@ -90,6 +90,10 @@ Partial Public Class Settings
     End Sub
 
     Private Sub Grabber_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+        ' Mono raises Shown again when the form is made visible inside this handler; it runs once.
+        Static gezeigt As Boolean
+        If gezeigt Then Exit Sub
+        gezeigt = True
         Dim Breite As Integer = ScanPanel.Width
         Dim Höhe As Integer = ScanPanel.Height
         Dim hint As New ToolTip()
@@ -264,7 +268,7 @@ Partial Public Class Settings
         If Me.Left < xlinks Or Me.Left > xrechts Then Me.Left = xlinks
 
         AllScreens(1) = xlinks : AllScreens(2) = xrechts  ' In System für Mehrfachmonitore übernehmen
-        AllScreens(3) = xlinks : AllScreens(4) = xrechts
+        AllScreens(3) = yoben : AllScreens(4) = yunten
 
         Me.Text = "OSMgrabber v0.95"
 

@@ -548,8 +548,7 @@ Partial Public Class Settings
                         If j = 1 Then coords(z, 6) = 0 : coords(z, 7) = 777
                         coords(z, 2) = NextB
                         coords(z, 3) = NextH
-                        ' The scroll left is shifted by NextB - LastB only when VKarten is even.
-                        If ig(VKarten) Then coords(z, 4) = x + NextB - LastB Else coords(z, 4) = x
+                        coords(z, 4) = x
                         coords(z, 5) = coords(z, 1)
                         x = x - NextB
                     Next j
@@ -698,7 +697,7 @@ Partial Public Class Settings
                         If j = 1 Then coords(z, 6) = 6 : coords(z, 7) = 777
                         coords(z, 2) = NextB
                         coords(z, 3) = NextH
-                        If ig(VKarten) Then coords(z, 4) = x + NextB - LastB Else coords(z, 4) = x
+                        coords(z, 4) = x
                         coords(z, 5) = coords(z, 1)
                         x = x - NextB
                     Next j 'Bis Zeilenanfang

@@ -1,0 +1,67 @@
+Imports System.Diagnostics
+Imports System.IO
+Imports System.Linq
+Imports System.Threading
+
+' What the tests share: the stand-in browser as its own process, the message loop while the
+' program works, and the answers a user gives to the program's dialogs.
+Public Class Stellvertreter
+    Implements IDisposable
+    Public Const Adresse As String = "https://www.openstreetmap.org/#map=15/52.51600/13.37700"
+    Private ReadOnly p As Process
+
+    Public Sub New(Optional links As Integer = 600, Optional oben As Integer = 0)
+        p = Process.Start("mono", String.Join(" ", Path.Combine(Wurzel, "stubs", "bin", "OSMbrowser.exe"), """" & Adresse & """", links, oben))
+        Thread.Sleep(4000)
+    End Sub
+
+    Public Shared ReadOnly Property Wurzel As String
+        Get
+            Return Path.GetFullPath(Path.Combine(Path.GetDirectoryName(GetType(Stellvertreter).Assembly.Location), "..", ".."))
+        End Get
+    End Property
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        p.Kill() : p.WaitForExit()
+    End Sub
+End Class
+
+Public Module Helfer
+    ' Pumps the message loop until bis holds or the seconds are up.
+    Public Function Warte(bis As Func(Of Boolean), sekunden As Integer) As Boolean
+        Dim ende As DateTime = DateTime.Now.AddSeconds(sekunden)
+        While Not bis() And DateTime.Now < ende
+            Application.DoEvents() : Thread.Sleep(20)
+        End While
+        Return bis()
+    End Function
+
+    ' The program as the user starts it: the form shown, the browser found.
+    Public Function Starte() As OSMgrabber.Settings
+        Dim f As New OSMgrabber.Settings()
+        f.Show()
+        Warte(Function() f.ToManage <> OSMgrabber.Settings.INIT0, 20)
+        Return f
+    End Function
+
+    ' Answers the next modal dialog: a file dialog gets the file name and its OK button, any other
+    ' form the result given.
+    Public Sub Antworte(Optional datei As String = Nothing, Optional ergebnis As DialogResult = DialogResult.OK)
+        Dim t As New System.Windows.Forms.Timer With {.Interval = 300}
+        Dim beantwortet As Boolean = False
+        AddHandler t.Tick,
+            Sub()
+                Dim d As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.Modal)
+                If d Is Nothing Then
+                    If beantwortet Then t.Stop()
+                ElseIf datei Is Nothing Then
+                    d.DialogResult = ergebnis : beantwortet = True
+                ElseIf Not beantwortet Then
+                    d.Controls.OfType(Of ComboBox)().Where(Function(c) c.GetType() Is GetType(ComboBox))(1).Text = datei
+                    d.Controls.OfType(Of Button)().First(Function(b) b.Text = "Save" Or b.Text = "Open").PerformClick()
+                    beantwortet = True
+                End If
+            End Sub
+        t.Start()
+    End Sub
+End Module
