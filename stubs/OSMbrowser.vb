@@ -32,9 +32,8 @@ Public Class Browser
             lat = Double.Parse(teil(1), CultureInfo.InvariantCulture)
             lon = Double.Parse(teil(2), CultureInfo.InvariantCulture)
         End If
-        Dim welt As Double = 256 * 2 ^ zoom
-        cx = Math.Round((lon + 180) / 360 * welt)
-        cy = Math.Round((1 - Math.Log(Math.Tan(lat * Math.PI / 180) + 1 / Math.Cos(lat * Math.PI / 180)) / Math.PI) / 2 * welt)
+        Dim p0 As Point = Welt(zoom, lat, lon)
+        cx = p0.X : cy = p0.Y
 
         Text = "Karte - OpenStreetMap"
         FormBorderStyle = FormBorderStyle.None
@@ -50,35 +49,47 @@ Public Class Browser
         Zeichne()
     End Sub
 
-    ' The address of the centre of the map area, as the website writes it.
-    Private Sub Zeichne()
-        Dim welt As Double = 256 * 2 ^ zoom
-        Dim lon As Double = cx / welt * 360 - 180
-        Dim lat As Double = Math.Atan(Math.Sinh(Math.PI * (1 - 2 * cy / welt))) * 180 / Math.PI
-        Adresse.Text = "https://www.openstreetmap.org/#map=" & zoom & "/" &
-            lat.ToString("0.00000", CultureInfo.InvariantCulture) & "/" & lon.ToString("0.00000", CultureInfo.InvariantCulture)
+    ' The world pixel of a place at a zoom, and back.
+    Public Shared Function Welt(zoom As Integer, lat As Double, lon As Double) As Point
+        Dim w As Double = 256 * 2 ^ zoom
+        Return New Point(Math.Round((lon + 180) / 360 * w), Math.Round((1 - Math.Log(Math.Tan(lat * Math.PI / 180) + 1 / Math.Cos(lat * Math.PI / 180)) / Math.PI) / 2 * w))
+    End Function
 
-        Dim x0 As Long = cx - Karte.Width \ 2, y0 As Long = cy - Karte.Height \ 2
-        Dim bild As New Bitmap(Karte.Width, Karte.Height)
+    Public Shared Function Ort(zoom As Integer, x As Long, y As Long) As Double()
+        Dim w As Double = 256 * 2 ^ zoom
+        Return {Math.Atan(Math.Sinh(Math.PI * (1 - 2 * y / w))) * 180 / Math.PI, x / w * 360 - 180}
+    End Function
+
+    ' The map from world pixel x0, y0 on, w x h.
+    Public Shared Function Male(x0 As Long, y0 As Long, w As Integer, h As Integer) As Bitmap
+        Dim bild As New Bitmap(w, h)
         Using g As Graphics = Graphics.FromImage(bild), schrift As New Font("DejaVu Sans", 9, GraphicsUnit.Pixel)
-            For bx As Long = Math.Floor(x0 / 16) To Math.Floor((x0 + Karte.Width) / 16)
-                For by As Long = Math.Floor(y0 / 16) To Math.Floor((y0 + Karte.Height) / 16)
-                    Dim h As Long = ((bx * 73856093L) Xor (by * 19349663L)) And &HFFFFFFL
-                    Using b As New SolidBrush(Color.FromArgb(150 + (h And 63), 150 + ((h >> 6) And 63), 150 + ((h >> 12) And 63)))
+            For bx As Long = Math.Floor(x0 / 16) To Math.Floor((x0 + w) / 16)
+                For by As Long = Math.Floor(y0 / 16) To Math.Floor((y0 + h) / 16)
+                    Dim k As Long = ((bx * 73856093L) Xor (by * 19349663L)) And &HFFFFFFL
+                    Using b As New SolidBrush(Color.FromArgb(150 + (k And 63), 150 + ((k >> 6) And 63), 150 + ((k >> 12) And 63)))
                         g.FillRectangle(b, CInt(bx * 16 - x0), CInt(by * 16 - y0), 16, 16)
                     End Using
                 Next
             Next
-            For gx As Long = Math.Floor(x0 / 128) * 128 To x0 + Karte.Width Step 128
-                g.DrawLine(Pens.DimGray, CInt(gx - x0), 0, CInt(gx - x0), Karte.Height)
-                For gy As Long = Math.Floor(y0 / 128) * 128 To y0 + Karte.Height Step 128
-                    g.DrawLine(Pens.DimGray, 0, CInt(gy - y0), Karte.Width, CInt(gy - y0))
+            For gx As Long = Math.Floor(x0 / 128) * 128 To x0 + w Step 128
+                g.DrawLine(Pens.DimGray, CInt(gx - x0), 0, CInt(gx - x0), h)
+                For gy As Long = Math.Floor(y0 / 128) * 128 To y0 + h Step 128
+                    g.DrawLine(Pens.DimGray, 0, CInt(gy - y0), w, CInt(gy - y0))
                     g.DrawString(gx \ 128 & "," & gy \ 128, schrift, Brushes.Black, CInt(gx - x0 + 3), CInt(gy - y0 + 3))
                 Next
             Next
         End Using
+        Return bild
+    End Function
+
+    ' The address names the centre of the map area, as the website writes it.
+    Private Sub Zeichne()
+        Dim o() As Double = Ort(zoom, cx, cy)
+        Adresse.Text = "https://www.openstreetmap.org/#map=" & zoom & "/" &
+            o(0).ToString("0.00000", CultureInfo.InvariantCulture) & "/" & o(1).ToString("0.00000", CultureInfo.InvariantCulture)
         Dim alt As Image = Karte.Image
-        Karte.Image = bild
+        Karte.Image = Male(cx - Karte.Width \ 2, cy - Karte.Height \ 2, Karte.Width, Karte.Height)
         If alt IsNot Nothing Then alt.Dispose()
     End Sub
 

@@ -1,0 +1,111 @@
+Imports System.IO
+Imports OSMbrowser
+Imports OSMgrabber
+
+' The run: Start, the Manager timer's steps, the caption and saving the map, against the
+' stand-in browser at (600, 0), whose map area begins 104 px below the window's top.
+Public Class GrabTests
+    Private ReadOnly start As Point = Browser.Welt(15, 52.516, 13.377)
+
+    Private Function Bereit(Optional ring As Boolean = False) As Settings
+        Dim f As Settings = Starte()
+        f.MouseEmptyMove.Checked = False : f.Delay.SelectedIndex = 0 : f.RingBox.Checked = False
+        f.ScanLine.Checked = ring
+        Return f
+    End Function
+
+    ' DieKarte is the browser's own drawing of the area that starts at tile 1's clip.
+    Private Sub GleichDerKarte(f As Settings)
+        Dim soll As Bitmap = Browser.Male(start.X - 450 + f.MapClipLeft, start.Y - 348 + f.MapClipTop - 104, f.KarteWidth, f.KarteHeight)
+        Dim falsch As Integer = 0
+        For x As Integer = 0 To f.KarteWidth - 1 Step 2
+            For y As Integer = 0 To f.KarteHeight - 1 Step 2
+                If f.colcomp(soll.GetPixel(x, y), f.DieKarte.GetPixel(x, y)) > 0 Then falsch += 1
+            Next
+        Next
+        Assert.Equal(0, falsch)
+    End Sub
+
+    <Fact>
+    Public Sub FullGrabStitchesTheMapAndReadsItsCorners()
+        Using b As New Stellvertreter()
+            Dim f As Settings = Bereit()
+            Dim datei As String = Path.Combine(Path.GetTempPath(), "osmgrabber-voll.png")
+            File.Delete(datei)
+            Antworte(datei)
+            f.MapStart.PerformClick()
+            Assert.True(Warte(Function() f.mapexists, 180))
+            Assert.Equal(Settings.TUNIX, f.ToManage)
+            Assert.Equal(4, f.Bildzahl)
+            GleichDerKarte(f)
+            Assert.Equal(New Size(f.KarteWidth, f.KarteHeight), Image.FromFile(datei).Size)
+            Dim ecken() As Point = {New Point(0, 0), New Point(1, 0), New Point(1, 1), New Point(0, 1)}
+            For i As Integer = 1 To 4
+                Dim o() As Double = Browser.Ort(15, start.X + ecken(i - 1).X * f.MapNettoWidth, start.Y + ecken(i - 1).Y * f.MapNettoHeight)
+                Assert.Equal(o(0), f.MapLoc(i, 0), 4)
+                Assert.Equal(o(1), f.MapLoc(i, 1), 4)
+            Next
+            f.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RingGrabClosesAtItsStart()
+        Using b As New Stellvertreter()
+            Dim f As Settings = Bereit(True)
+            Antworte(Path.Combine(Path.GetTempPath(), "osmgrabber-ring.png"))
+            f.MapStart.PerformClick()
+            Assert.True(Warte(Function() f.mapexists, 180))
+            Assert.Equal(2 * (2 + 2) - 3, f.Bildzahl)
+            Assert.Equal(4, f.Eckzahl)
+            GleichDerKarte(f)
+            f.grabURL(0)
+            Assert.Equal(f.MapLoc(1, 0), f.MapLoc(0, 0))
+            Assert.Equal(f.MapLoc(1, 1), f.MapLoc(0, 1))
+            f.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub StopHaltsTheRun()
+        Using b As New Stellvertreter()
+            Dim f As Settings = Bereit()
+            f.MapStart.PerformClick()
+            Assert.True(Warte(Function() f.Bildzahl = 1 And f.ToManage = Settings.MOVE1, 60))
+            f.MapStop.PerformClick()
+            Warte(Function() False, 3)
+            Assert.Equal(Settings.TUNIX, f.ToManage)
+            Assert.True(f.Bildzahl <= 2)
+            Assert.False(f.Manager.Enabled)
+            Assert.True(f.MapStart.Enabled)
+            f.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CaptionIsWrittenIntoTheMapWhereItWasPut()
+        Using b As New Stellvertreter()
+            Dim f As Settings = Bereit(True)
+            f.ScanCorner.Checked = True
+            f.Add2Map.Checked = True
+            f.MapStart.PerformClick()
+            Assert.True(Warte(Function() f.ToManage = Settings.ADDIT And f.TabControl.SelectedIndex = 1, 180))
+            f.ZusatzText.Text = "MW" : f.FarbButton3.Checked = True
+            f.AddLeft = 100 : f.AddTop = 50 : f.Map2Preview(1)
+            Dim datei As String = Path.Combine(Path.GetTempPath(), "osmgrabber-text.png")
+            Antworte(datei)
+            f.rr.PerformClick()
+            Assert.True(Warte(Function() f.mapexists, 30))
+            Dim karte As New Bitmap(datei)
+            Dim rahmen As New RectangleF(100 / f.MapPrefFk, 50 / f.MapPrefFk, f.AddWi / f.MapPrefFk, f.AddHi / f.MapPrefFk)
+            Dim rot As Integer = 0
+            For x As Integer = 0 To karte.Width - 1
+                For y As Integer = 0 To karte.Height - 1
+                    If karte.GetPixel(x, y).ToArgb() = Color.Red.ToArgb() Then rot += 1 : Assert.True(rahmen.Contains(x, y))
+                Next
+            Next
+            Assert.True(rot > 100)
+            f.Close()
+        End Using
+    End Sub
+End Class
