@@ -210,6 +210,11 @@ Partial Public Class Settings
         sr.Close()
         s = "N=" + round2(maxlat) + "..." + round2(minlat) + ", W=" + round2(maxlon) + "..." + round2(minlon)
         CoordResult.Text = Str(punkte) + " Punkte, " + s
+        ' With a map, the route shows on it at once.
+        f = ToManage
+        ToManage = DRWRT
+        If mapexists Then Map2Preview(0)
+        ToManage = f
     End Sub
 
     ''' <summary>
@@ -220,6 +225,7 @@ Partial Public Class Settings
         roco(0, 1) = 0
         roco(0, 2) = -9999
         CoordResult.Text = ""
+        If mapexists Then Map2Preview(0)
     End Sub
 
     ''' <summary>

@@ -29,7 +29,7 @@ Public Class BrowserTests
     <Fact>
     Public Sub WindowBelowTheScreenIsRefused()
         Using b As New Stellvertreter(600, 400)
-            Antworte()
+            Antworte("")
             Dim f As Settings = Starte()
             Assert.Equal(Settings.INAKT, f.ToManage)
             f.Close()

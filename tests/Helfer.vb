@@ -44,22 +44,25 @@ Public Module Helfer
         Return f
     End Function
 
-    ' Answers the next modal dialog: a file dialog gets the file name and its OK button, any other
-    ' form the result given.
-    Public Sub Antworte(Optional datei As String = Nothing, Optional ergebnis As DialogResult = DialogResult.OK)
+    ' Answers the next modal dialogs in turn: a file dialog gets the file name and its OK button,
+    ' another form (answer "") OK.
+    Public Sub Antworte(ParamArray antworten() As String)
         Dim t As New System.Windows.Forms.Timer With {.Interval = 300}
-        Dim beantwortet As Boolean = False
+        Dim zuletzt As Form = Nothing
+        Dim n As Integer = 0
         AddHandler t.Tick,
             Sub()
                 Dim d As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.Modal)
-                If d Is Nothing Then
-                    If beantwortet Then t.Stop()
-                ElseIf datei Is Nothing Then
-                    d.DialogResult = ergebnis : beantwortet = True
-                ElseIf Not beantwortet Then
-                    d.Controls.OfType(Of ComboBox)().Where(Function(c) c.GetType() Is GetType(ComboBox))(1).Text = datei
-                    d.Controls.OfType(Of Button)().First(Function(b) b.Text = "Save" Or b.Text = "Open").PerformClick()
-                    beantwortet = True
+                If d Is Nothing And n = antworten.Length Then t.Stop()
+                If d Is Nothing OrElse (d IsNot zuletzt And n = antworten.Length) Then Exit Sub
+                Dim ok As Button = d.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text = "Save" Or b.Text = "Open")
+                If d Is zuletzt Then
+                    If ok Is Nothing Then d.DialogResult = DialogResult.OK
+                ElseIf ok Is Nothing Then
+                    d.DialogResult = DialogResult.OK : zuletzt = d : n += 1
+                Else
+                    d.Controls.OfType(Of ComboBox)().Where(Function(c) c.GetType() Is GetType(ComboBox))(1).Text = antworten(n)
+                    ok.PerformClick() : zuletzt = d : n += 1
                 End If
             End Sub
         t.Start()
