@@ -102,10 +102,12 @@ int GetWindowRect(void *hwnd, RECT *r)
     return 1;
 }
 
+/* With no window manager here, the keyboard then follows the pointer, so the program's own
+   windows still get what is typed into them. */
 void SetForegroundWindow(void *hwnd)
 {
     XRaiseWindow(display(), (Window)hwnd);
-    XSetInputFocus(dpy, (Window)hwnd, RevertToParent, CurrentTime);
+    XSetInputFocus(dpy, PointerRoot, RevertToPointerRoot, CurrentTime);
     XSync(dpy, False);
 }
 

@@ -53,6 +53,7 @@ Public Class GrabTests
     Public Sub RingGrabClosesAtItsStart()
         Using b As New Stellvertreter()
             Dim f As Settings = Bereit(True)
+            File.Delete(Path.Combine(Path.GetTempPath(), "osmgrabber-ring.png"))
             Antworte(Path.Combine(Path.GetTempPath(), "osmgrabber-ring.png"))
             f.MapStart.PerformClick()
             Assert.True(Warte(Function() f.mapexists, 180))
@@ -93,6 +94,7 @@ Public Class GrabTests
             f.ZusatzText.Text = "MW" : f.FarbButton3.Checked = True
             f.AddLeft = 100 : f.AddTop = 50 : f.Map2Preview(1)
             Dim datei As String = Path.Combine(Path.GetTempPath(), "osmgrabber-text.png")
+            File.Delete(datei)
             Antworte(datei)
             f.rr.PerformClick()
             Assert.True(Warte(Function() f.mapexists, 30))
