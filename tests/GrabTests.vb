@@ -7,9 +7,9 @@ Imports OSMgrabber
 Public Class GrabTests
     Private ReadOnly start As Point = Browser.Welt(15, 52.516, 13.377)
 
-    Private Function Bereit(Optional ring As Boolean = False) As Settings
+    Private Function Bereit(Optional ring As Boolean = False, Optional leer As Boolean = False) As Settings
         Dim f As Settings = Starte()
-        f.MouseEmptyMove.Checked = False : f.Delay.SelectedIndex = 0 : f.RingBox.Checked = False
+        f.MouseEmptyMove.Checked = leer : f.Delay.SelectedIndex = 0 : f.RingBox.Checked = False
         f.ScanLine.Checked = ring
         Return f
     End Function
@@ -29,7 +29,8 @@ Public Class GrabTests
     <Fact>
     Public Sub FullGrabStitchesTheMapAndReadsItsCorners()
         Using b As New Stellvertreter()
-            Dim f As Settings = Bereit()
+            ' The empty move shifts each tile by 5, 5; the correcting moves take it back.
+            Dim f As Settings = Bereit(leer:=True)
             Dim datei As String = Path.Combine(Path.GetTempPath(), "osmgrabber-voll.png")
             File.Delete(datei)
             Antworte(datei)
@@ -37,6 +38,7 @@ Public Class GrabTests
             Assert.True(Warte(Function() f.mapexists, 180))
             Assert.Equal(Settings.TUNIX, f.ToManage)
             Assert.Equal(4, f.Bildzahl)
+            Assert.True(f.SumKorrX > 0 And f.SumKorrY > 0)
             GleichDerKarte(f)
             Assert.Equal(New Size(f.KarteWidth, f.KarteHeight), Image.FromFile(datei).Size)
             Dim ecken() As Point = {New Point(0, 0), New Point(1, 0), New Point(1, 1), New Point(0, 1)}
