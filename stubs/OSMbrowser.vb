@@ -1,7 +1,7 @@
 ' Stand-in for a web browser that shows the OpenStreetMap website, for running OSMgrabber where
 ' there is no network. Its window title holds "OpenStreetMap". At the top an address box, below it
 ' a one-colour strip, then the map area down to the window's bottom edge. The map is drawn from
-' world pixel coordinates (Web Mercator, 256 px for the world at zoom 0), with coloured blocks,
+' world pixel coordinates (Web Mercator, 256 px for the world at zoom 0), with coloured cells,
 ' grid lines and labels, so one place always looks the same. A left-button drag pans it one pixel
 ' per pixel, and the address always names the centre of the map area. A press in the address box
 ' selects the whole address and puts it on the clipboard at once.
@@ -60,18 +60,21 @@ Public Class Browser
         Return {Math.Atan(Math.Sinh(Math.PI * (1 - 2 * y / w))) * 180 / Math.PI, x / w * 360 - 180}
     End Function
 
-    ' The map from world pixel x0, y0 on, w x h.
+    ' The map from world pixel x0, y0 on, w x h: cells of 4 x 4 px in colours from their place,
+    ' grid lines every 128 px and their labels.
     Public Shared Function Male(x0 As Long, y0 As Long, w As Integer, h As Integer) As Bitmap
-        Dim bild As New Bitmap(w, h)
-        Using g As Graphics = Graphics.FromImage(bild), schrift As New Font("DejaVu Sans", 9, GraphicsUnit.Pixel)
-            For bx As Long = Math.Floor(x0 / 16) To Math.Floor((x0 + w) / 16)
-                For by As Long = Math.Floor(y0 / 16) To Math.Floor((y0 + h) / 16)
-                    Dim k As Long = ((bx * 73856093L) Xor (by * 19349663L)) And &HFFFFFFL
-                    Using b As New SolidBrush(Color.FromArgb(150 + (k And 63), 150 + ((k >> 6) And 63), 150 + ((k >> 12) And 63)))
-                        g.FillRectangle(b, CInt(bx * 16 - x0), CInt(by * 16 - y0), 16, 16)
-                    End Using
-                Next
+        Dim bild As New Bitmap(w, h, Imaging.PixelFormat.Format32bppArgb)
+        Dim farben(w * h - 1) As Integer
+        For y As Integer = 0 To h - 1
+            For x As Integer = 0 To w - 1
+                Dim k As Long = ((((x0 + x) >> 2) * 73856093L) Xor (((y0 + y) >> 2) * 19349663L)) And &HFFFFFFL
+                farben(y * w + x) = Color.FromArgb(150 + (k And 63), 150 + ((k >> 6) And 63), 150 + ((k >> 12) And 63)).ToArgb()
             Next
+        Next
+        Dim daten As Imaging.BitmapData = bild.LockBits(New Rectangle(0, 0, w, h), Imaging.ImageLockMode.WriteOnly, bild.PixelFormat)
+        Runtime.InteropServices.Marshal.Copy(farben, 0, daten.Scan0, farben.Length)
+        bild.UnlockBits(daten)
+        Using g As Graphics = Graphics.FromImage(bild), schrift As New Font("DejaVu Sans", 9, GraphicsUnit.Pixel)
             For gx As Long = Math.Floor(x0 / 128) * 128 To x0 + w Step 128
                 g.DrawLine(Pens.DimGray, CInt(gx - x0), 0, CInt(gx - x0), h)
                 For gy As Long = Math.Floor(y0 / 128) * 128 To y0 + h Step 128
