@@ -30,49 +30,49 @@ Public Class RouteTests
     <Fact>
     Public Sub GpxAndKmlLoadTheirPointsAndBounds()
         Using b As New Stellvertreter()
-        Dim f As Settings = Starte()
-        Lade(f, "route.gpx")
-        Assert.Equal(20, f.roco(0, 0))
-        Assert.Equal(" 20 Punkte, N=52.3°...52.3°, W=13.4°...13.59°", f.CoordResult.Text)
-        Lade(f, "route.kml")
-        Assert.Equal(3, f.roco(0, 0))
-        Assert.Equal({13.2, 52.2}, {f.roco(3, 0), f.roco(3, 1)})
-        Assert.Equal(" 3 Punkte, N=52.1°...52.4°, W=13.1°...13.3°", f.CoordResult.Text)
-        Lade(f, "leer.gpx")
-        Assert.Equal(3, f.roco(0, 0))
+            Dim f As Settings = Starte()
+            Lade(f, "route.gpx")
+            Assert.Equal(20, f.roco(0, 0))
+            Assert.Equal(" 20 Punkte, N=52.3°...52.3°, W=13.4°...13.59°", f.CoordResult.Text)
+            Lade(f, "route.kml")
+            Assert.Equal(3, f.roco(0, 0))
+            Assert.Equal({13.2, 52.2}, {f.roco(3, 0), f.roco(3, 1)})
+            Assert.Equal(" 3 Punkte, N=52.1°...52.4°, W=13.1°...13.3°", f.CoordResult.Text)
+            Lade(f, "leer.gpx")
+            Assert.Equal(3, f.roco(0, 0))
         End Using
     End Sub
 
     <Fact>
     Public Sub RouteShowsWhereItsCoordinatesLieUntilDeleted()
         Using b As New Stellvertreter()
-        Dim f As Settings = MitKarte()
-        Lade(f, "route.gpx")
-        Assert.Equal(1, f.roco(0, 1))
-        ' 52.3 N, 13.45 E: 400 px down, 550 px across.
-        Assert.Equal(Color.Black.ToArgb(), f.RouteMap.GetPixel(550, 400).ToArgb())
-        Assert.Equal(0, f.RouteMap.GetPixel(550, 410).A)
-        Dim vorschau = Function() CType(f.MapPreview.Image, Bitmap).GetPixel(550 * f.MapPrefFk, 400 * f.MapPrefFk)
-        Assert.True(vorschau().R < 80)
-        f.DelCoords.PerformClick()
-        Assert.Equal(Color.White.ToArgb(), vorschau().ToArgb())
+            Dim f As Settings = MitKarte()
+            Lade(f, "route.gpx")
+            Assert.Equal(1, f.roco(0, 1))
+            ' 52.3 N, 13.45 E: 400 px down, 550 px across.
+            Assert.Equal(Color.Black.ToArgb(), f.RouteMap.GetPixel(550, 400).ToArgb())
+            Assert.Equal(0, f.RouteMap.GetPixel(550, 410).A)
+            Dim vorschau = Function() CType(f.MapPreview.Image, Bitmap).GetPixel(550 * f.MapPrefFk, 400 * f.MapPrefFk)
+            Assert.True(vorschau().R < 80)
+            f.DelCoords.PerformClick()
+            Assert.Equal(Color.White.ToArgb(), vorschau().ToArgb())
         End Using
     End Sub
 
     <Fact>
     Public Sub VideoFollowsTheRouteInFfmpeg()
         Using b As New Stellvertreter()
-        Dim f As Settings = MitKarte()
-        f.VideoHeight.SelectedIndex = 3
-        Lade(f, "route.gpx")
-        Dim video As String = Path.Combine(Path.GetTempPath(), "osmgrabber-route.mp4")
-        File.Delete(video)
-        Antworte("/usr/bin/ffmpeg", video)
-        f.TabControl.SelectedTab = f.TabAniRoute
-        f.VideoButton.PerformClick()
-        Dim p As Process = Process.Start(New ProcessStartInfo("ffprobe", "-v error -count_frames -select_streams v:0 -show_entries stream=nb_read_frames,width,height -of csv=p=0 " & video) With {.UseShellExecute = False, .RedirectStandardOutput = True})
-        Assert.Equal("960,720,20", p.StandardOutput.ReadToEnd().Trim())
-        Assert.Empty(Directory.GetFiles(Path.GetTempPath(), "osmgrabber-route.mp4frame*"))
+            Dim f As Settings = MitKarte()
+            f.VideoHeight.SelectedIndex = 3
+            Lade(f, "route.gpx")
+            Dim video As String = Path.Combine(Path.GetTempPath(), "osmgrabber-route.mp4")
+            File.Delete(video)
+            Antworte("/usr/bin/ffmpeg", video)
+            f.TabControl.SelectedTab = f.TabAniRoute
+            f.VideoButton.PerformClick()
+            Dim p As Process = Process.Start(New ProcessStartInfo("ffprobe", "-v error -count_frames -select_streams v:0 -show_entries stream=nb_read_frames,width,height -of csv=p=0 " & video) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+            Assert.Equal("960,720,20", p.StandardOutput.ReadToEnd().Trim())
+            Assert.Empty(Directory.GetFiles(Path.GetTempPath(), "osmgrabber-route.mp4frame*"))
         End Using
     End Sub
 End Class
