@@ -25,7 +25,8 @@ static Display *display(void)
 static Window *toplevels(unsigned int *n)
 {
     Window root, parent, *kids = NULL;
-    if (!XQueryTree(display(), DefaultRootWindow(dpy), &root, &parent, &kids, n)) *n = 0;
+    Display *d = display();
+    if (!XQueryTree(d, DefaultRootWindow(d), &root, &parent, &kids, n)) *n = 0;
     return kids;
 }
 
@@ -124,11 +125,12 @@ void mouse_event(int flags, int dx, int dy, int data, int extra)
     Window root, child;
     int x, y, wx, wy;
     unsigned int mask;
+    Display *d = display();
     if (flags & MOUSEEVENTF_MOVE) {
-        XQueryPointer(display(), DefaultRootWindow(dpy), &root, &child, &x, &y, &wx, &wy, &mask);
-        XTestFakeMotionEvent(dpy, -1, x + dx, y + dy, CurrentTime);
+        XQueryPointer(d, DefaultRootWindow(d), &root, &child, &x, &y, &wx, &wy, &mask);
+        XTestFakeMotionEvent(d, -1, x + dx, y + dy, CurrentTime);
     }
-    if (flags & MOUSEEVENTF_LEFTDOWN) XTestFakeButtonEvent(display(), 1, True, CurrentTime);
-    if (flags & MOUSEEVENTF_LEFTUP) XTestFakeButtonEvent(display(), 1, False, CurrentTime);
-    XSync(dpy, False);
+    if (flags & MOUSEEVENTF_LEFTDOWN) XTestFakeButtonEvent(d, 1, True, CurrentTime);
+    if (flags & MOUSEEVENTF_LEFTUP) XTestFakeButtonEvent(d, 1, False, CurrentTime);
+    XSync(d, False);
 }

@@ -12,8 +12,24 @@ Public Class Stellvertreter
 
     Public Sub New(Optional links As Integer = 600, Optional oben As Integer = 0)
         p = Process.Start("mono", String.Join(" ", Path.Combine(Wurzel, "stubs", "bin", "OSMbrowser.exe"), """" & Adresse & """", links, oben))
-        Thread.Sleep(4000)
+        Dim ende As DateTime = DateTime.Now.AddSeconds(30)
+        While Not Offen(links, oben) And DateTime.Now < ende
+            Thread.Sleep(200)
+        End While
+        Thread.Sleep(500)
     End Sub
+
+    ' Whether a window titled OpenStreetMap stands at links, oben.
+    Private Shared Function Offen(links As Integer, oben As Integer) As Boolean
+        Dim h As IntPtr = OSMgrabber.Settings.GetWindow(IntPtr.Zero, 0)
+        While h <> IntPtr.Zero
+            Dim titel As String = Space(255), r As Rectangle
+            OSMgrabber.Settings.GetWindowText(h, titel, 255) : OSMgrabber.Settings.GetWindowRect(h, r)
+            If titel.Contains("OpenStreetMap") And r.X = links And r.Y = oben Then Return True
+            h = OSMgrabber.Settings.GetWindow(h, 2)
+        End While
+        Return False
+    End Function
 
     Public Shared ReadOnly Property Wurzel As String
         Get
