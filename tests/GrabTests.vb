@@ -3,7 +3,7 @@ Imports OSMbrowser
 Imports OSMgrabber
 
 ' The run: Start, the Manager timer's steps, the caption and saving the map, against the
-' stand-in browser at (600, 0), whose map area begins 104 px below the window's top.
+' stand-in browser, whose map area begins 104 px below the window's top.
 Public Class GrabTests
     Private ReadOnly start As Point = Browser.Welt(15, 52.516, 13.377)
 
@@ -16,7 +16,7 @@ Public Class GrabTests
 
     ' DieKarte is the browser's own drawing of the area that starts at tile 1's clip.
     Private Sub GleichDerKarte(f As Settings)
-        Dim soll As Bitmap = Browser.Male(start.X - 450 + f.MapClipLeft, start.Y - 348 + f.MapClipTop - 104, f.KarteWidth, f.KarteHeight)
+        Dim soll As Bitmap = Browser.Male(start.X - 450 + f.MapClipLeft - f.coords(1, 4), start.Y - 348 + f.MapClipTop - 104 - f.coords(1, 5), f.KarteWidth, f.KarteHeight)
         Dim falsch As Integer = 0
         For x As Integer = 0 To f.KarteWidth - 1 Step 2
             For y As Integer = 0 To f.KarteHeight - 1 Step 2
@@ -52,14 +52,16 @@ Public Class GrabTests
     End Sub
 
     <Fact>
-    Public Sub RingGrabClosesAtItsStart()
-        Using b As New Stellvertreter()
+    Public Sub RingGrabUnderTheFormClosesAtItsStart()
+        ' The browser lies partly under the program's window, which hides itself for each capture.
+        Using b As New Stellvertreter(300, 0)
             Dim f As Settings = Bereit(True)
             File.Delete(Path.Combine(Path.GetTempPath(), "osmgrabber-ring.png"))
             Antworte(Path.Combine(Path.GetTempPath(), "osmgrabber-ring.png"))
             f.MapStart.PerformClick()
             Assert.True(Warte(Function() f.mapexists, 180))
             Assert.Equal(2 * (2 + 2) - 3, f.Bildzahl)
+            Assert.True(f.overlap)
             Assert.Equal(4, f.Eckzahl)
             GleichDerKarte(f)
             f.grabURL(0)
