@@ -75,10 +75,12 @@ Public Class Browser
         Runtime.InteropServices.Marshal.Copy(farben, 0, daten.Scan0, farben.Length)
         bild.UnlockBits(daten)
         Using g As Graphics = Graphics.FromImage(bild), schrift As New Font("DejaVu Sans", 9, GraphicsUnit.Pixel)
+            For gy As Long = Math.Floor(y0 / 128) * 128 To y0 + h Step 128
+                g.DrawLine(Pens.DimGray, 0, CInt(gy - y0), w, CInt(gy - y0))
+            Next
             For gx As Long = Math.Floor(x0 / 128) * 128 To x0 + w Step 128
                 g.DrawLine(Pens.DimGray, CInt(gx - x0), 0, CInt(gx - x0), h)
                 For gy As Long = Math.Floor(y0 / 128) * 128 To y0 + h Step 128
-                    g.DrawLine(Pens.DimGray, 0, CInt(gy - y0), w, CInt(gy - y0))
                     g.DrawString(gx \ 128 & "," & gy \ 128, schrift, Brushes.Black, CInt(gx - x0 + 3), CInt(gy - y0 + 3))
                 Next
             Next
