@@ -1,6 +1,7 @@
 Imports System.Diagnostics
 Imports System.IO
 Imports System.Linq
+Imports System.Reflection
 Imports System.Threading
 
 ' What the tests share: the stand-in browser as its own process, the message loop while the
@@ -59,6 +60,11 @@ Public Module Helfer
         Warte(Function() f.ToManage <> OSMgrabber.Settings.INIT0, 20)
         Return f
     End Function
+
+    ' Raises a control's event as the user's click or scroll does, e.g. Löse(label, "OnClick").
+    Public Sub Löse(c As Control, ereignis As String)
+        c.GetType().GetMethod(ereignis, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
+    End Sub
 
     ' Answers the next modal dialogs in turn: a file dialog gets the file name and its OK button,
     ' another form (answer "") OK.
