@@ -49,6 +49,8 @@ Partial Public Class Settings
             If trimmX < DRWRT Then trimmX = DRWRT
 
             Thread.Sleep(trimmX)
+            ' A pointer held at a screen edge never meets its target: Stop must still reach stopit.
+            Windows.Forms.Application.DoEvents()
 
             ' The real cursor position is read again each pass, so any difference between the
             ' requested and actual move is corrected on the next step.
@@ -178,11 +180,12 @@ Partial Public Class Settings
         For Each dieserkey In keyStruktur.GetSubKeyNames
             If dieserkey = name Then foundname = True
         Next
+        keyStruktur.Close()
 
         key = key & "\" + name
 
         If Not foundname Then
-            keyName.CreateSubKey(key)
+            keyName.CreateSubKey(key).Close()
         End If
 
         keyStruktur = keyName.OpenSubKey(key)
@@ -192,11 +195,12 @@ Partial Public Class Settings
         For Each dieserkey In keyStruktur.GetSubKeyNames
             If dieserkey = prog Then foundprog = True
         Next
+        keyStruktur.Close()
 
         key = key + "\" + prog
 
         If Not foundprog Then
-            keyName.CreateSubKey(key)
+            keyName.CreateSubKey(key).Close()
         End If
 
         keyName.Close()

@@ -83,6 +83,7 @@ Partial Public Class Settings
             J -= 1
         Loop Until M > 0
         OSMRandTop = M + 1
+        datx.Dispose()
 
         ' From here the OSMRand fields stop holding scan positions, and DrawRoute subtracts them
         ' from the DieKarte size as margins. Left 100, right 900, MapClipLeft 150 and MapClipRight
@@ -147,27 +148,30 @@ Partial Public Class Settings
             End If
             zeile = sr.ReadLine
             Do
-                punkte += 1
-                ' Each line is lon,lat with an optional altitude, and without a second comma Mid
-                ' takes the rest of the line. Val stops at the first non-numeric character and
-                ' always reads "." as the decimal point.
-                ip1 = InStr(zeile, ",")
-                ip2 = InStr(ip1 + 1, zeile, ",")
-                If ip2 < 1 Then ip2 = 99
-                lon = Val(Mid(zeile, 1, ip1 - 1))
-                lat = Val(Mid(zeile, ip1 + 1, ip2 - ip1))
-                roco(punkte, 0) = lon
-                roco(punkte, 1) = lat
+                ' A line without a comma, such as a blank one, holds no point.
+                If InStr(zeile, ",") > 0 Then
+                    punkte += 1
+                    ' Each line is lon,lat with an optional altitude, and without a second comma Mid
+                    ' takes the rest of the line. Val stops at the first non-numeric character and
+                    ' always reads "." as the decimal point.
+                    ip1 = InStr(zeile, ",")
+                    ip2 = InStr(ip1 + 1, zeile, ",")
+                    If ip2 < 1 Then ip2 = 99
+                    lon = Val(Mid(zeile, 1, ip1 - 1))
+                    lat = Val(Mid(zeile, ip1 + 1, ip2 - ip1))
+                    roco(punkte, 0) = lon
+                    roco(punkte, 1) = lat
 
-                ' The names are inverted: maxlon ends as the smallest longitude, minlon as the
-                ' largest, maxlat as the smallest latitude and minlat as the largest. With no
-                ' points the ±180 seeds are shown.
-                If lon < maxlon Then maxlon = lon
-                If lon > minlon Then minlon = lon
-                If lat > minlat Then minlat = lat
-                If lat < maxlat Then maxlat = lat
+                    ' The names are inverted: maxlon ends as the smallest longitude, minlon as the
+                    ' largest, maxlat as the smallest latitude and minlat as the largest. With no
+                    ' points the ±180 seeds are shown.
+                    If lon < maxlon Then maxlon = lon
+                    If lon > minlon Then minlon = lon
+                    If lat > minlat Then minlat = lat
+                    If lat < maxlat Then maxlat = lat
+                End If
                 zeile = sr.ReadLine
-            Loop Until zeile = "</coordinates>"
+            Loop Until zeile = "</coordinates>" Or zeile Is Nothing
 
         ElseIf s = "gpx" Then
             ' Only the first track segment is read.
@@ -199,7 +203,7 @@ Partial Public Class Settings
                     If lat < maxlat Then maxlat = lat
                 End If
                 zeile = sr.ReadLine
-            Loop Until zeile = "</trkseg>"
+            Loop Until zeile = "</trkseg>" Or zeile Is Nothing
         End If
 
         roco(0, 0) = punkte
@@ -599,6 +603,7 @@ Partial Public Class Settings
                 cvi = RouteMap.Width / 10
                 g.DrawEllipse(pmap, ipx - cvi, ipy - cvi, 2 * cvi, 2 * cvi)
                 g.DrawString(Str(Int(minlat)) + " km", schrift, Brushes.Blue, ipx + cvi, ipy)
+                pmap.Dispose() : schrift.Dispose()
 
             Else
                 'rechteck zeichnen
@@ -615,9 +620,11 @@ Partial Public Class Settings
                     ipx = roco(ip, 4) - rbreite / 2
                     ipy = roco(ip, 5) - rhoehe / 2
                     g.DrawRectangle(pmap, ipx, ipy, rbreite, rhoehe)
+                    pmap.Dispose()
                 End If
             End If
         End Using
+        pr.Dispose() : pk.Dispose()
     End Sub
 
     ''' <summary>
@@ -661,9 +668,8 @@ Partial Public Class Settings
 
         vi = Int(AniDelay.Value ^ 2 * 10 / 2)
         ' Any non-negative roco(0,2) marks the position table as current, so DrawRoute does not
-        ' rebuild it during export. Columns 2 to 5 must already be filled by an earlier preview
-        ' draw.
-        roco(0, 2) = vi
+        ' rebuild it during export. A stale table keeps its mark and is rebuilt by DrawRoute(1).
+        If roco(0, 2) > -9000 Then roco(0, 2) = vi
         zoomf = 25 / AniZoom.Value ^ 2
         videht = Val(VideoHeight.SelectedItem)
         If VideoFormat1.Checked Then viderfirst = videht * 4 / 3 Else viderfirst = videht * 16 / 9
@@ -708,6 +714,7 @@ Partial Public Class Settings
             zwischenziel = f + "frame" + zwischenziel.Substring(Len(zwischenziel) - 6) + ".png"
             g.Save(zwischenziel)
         Next
+        g.Dispose()
 
         zwischenziel = """" + ffmpegpath + """" + " -r 25 -f image2 -i " + """" + f + "frame%06d.png" + """"
         zwischenziel += " -y -b" + word + """" + n + """"

@@ -187,12 +187,12 @@ Partial Public Class Settings
 
     Declare Unicode Function SetWindowPos Lib "user32.dll" _
                                               (ByVal hwnd As IntPtr,
-                                               ByVal hWndInsertAfter As Long,
-                                               ByVal X As Long,
-                                               ByVal y As Long,
-                                               ByVal cx As Long,
-                                               ByVal cy As Long,
-                                               ByVal wFlags As Long) As Long
+                                               ByVal hWndInsertAfter As IntPtr,
+                                               ByVal X As Integer,
+                                               ByVal y As Integer,
+                                               ByVal cx As Integer,
+                                               ByVal cy As Integer,
+                                               ByVal wFlags As Integer) As Integer
 
     Declare Unicode Function PostMessage Lib "user32.dll" _
                                                (ByVal hwnd As IntPtr,

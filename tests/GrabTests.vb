@@ -83,6 +83,14 @@ Public Class GrabTests
             Assert.True(f.Bildzahl <= 2)
             Assert.False(f.Manager.Enabled)
             Assert.True(f.MapStart.Enabled)
+            ' A drag past the screen's edge, where the pointer stops short of its target: Stop ends it.
+            f.MapNeu.PerformClick()
+            Dim t As New Timer With {.Interval = 1000}
+            AddHandler t.Tick, Sub()
+                                   t.Stop() : Löse(f.MapStop, "OnClick")
+                               End Sub
+            t.Start() : f.MausMove(-5000, 0)
+            Assert.False(t.Enabled)
             f.Close()
         End Using
     End Sub

@@ -73,5 +73,9 @@ Public Class PlanTests
             Assert.Equal(5, f.MapHorzBox.SelectedIndex + 2)
             Assert.InRange(höhe, breite * verhältnis - H / 2, breite * verhältnis + H / 2)
         Next
+        ' Both counts at their last entry, 20.
+        f.AFormat.SelectedIndex = 0 : f.MapHorzBox.SelectedIndex = 18 : f.MapVertBox.SelectedIndex = 18
+        f.AFormat.SelectedIndex = 1
+        Assert.InRange((f.MapVertBox.SelectedIndex + 2) * H + 20, ((f.MapHorzBox.SelectedIndex + 2) * B + 20) * 1.414 - H / 2, ((f.MapHorzBox.SelectedIndex + 2) * B + 20) * 1.414 + H / 2)
     End Sub
 End Class

@@ -40,6 +40,15 @@ Public Class RouteTests
             Assert.Equal(" 3 Punkte, N=52.1°...52.4°, W=13.1°...13.3°", f.CoordResult.Text)
             Lade(f, "leer.gpx")
             Assert.Equal(3, f.roco(0, 0))
+            ' A blank line and no closing tag in KML, an indented closing tag in GPX.
+            Dim datei As String = Path.Combine(Path.GetTempPath(), "osmgrabber-offen.kml")
+            File.WriteAllText(datei, "<coordinates>" & vbLf & "13.1,52.1,0" & vbLf & vbLf & "13.2,52.2,0" & vbLf)
+            Lade(f, datei)
+            Assert.Equal({2, 13.2}, {f.roco(0, 0), f.roco(2, 0)})
+            datei = Path.ChangeExtension(datei, "gpx")
+            File.WriteAllText(datei, "<trkseg>" & vbLf & "<trkpt lat=""52.1"" lon=""13.1""></trkpt>" & vbLf & "  </trkseg>" & vbLf)
+            Lade(f, datei)
+            Assert.Equal({1, 52.1}, {f.roco(0, 0), f.roco(1, 1)})
         End Using
     End Sub
 
@@ -62,9 +71,12 @@ Public Class RouteTests
     <Fact>
     Public Sub VideoFollowsTheRouteInFfmpeg()
         Using b As New Stellvertreter()
+            ' The route is loaded before the map is there, so no preview has placed it yet.
             Dim f As Settings = MitKarte()
             f.VideoHeight.SelectedIndex = 3
+            f.mapexists = False
             Lade(f, "route.gpx")
+            f.mapexists = True
             Dim video As String = Path.Combine(Path.GetTempPath(), "osmgrabber-route.mp4")
             File.Delete(video)
             Antworte("/usr/bin/ffmpeg", video)
@@ -73,6 +85,7 @@ Public Class RouteTests
             Dim p As Process = Process.Start(New ProcessStartInfo("ffprobe", "-v error -count_frames -select_streams v:0 -show_entries stream=nb_read_frames,width,height -of csv=p=0 " & video) With {.UseShellExecute = False, .RedirectStandardOutput = True})
             Assert.Equal("960,720,20", p.StandardOutput.ReadToEnd().Trim())
             Assert.Empty(Directory.GetFiles(Path.GetTempPath(), "osmgrabber-route.mp4frame*"))
+            Assert.NotEqual(Color.White.ToArgb(), f.DieKarte.GetPixel(550, 400).ToArgb())
         End Using
     End Sub
 End Class
