@@ -149,12 +149,12 @@ Partial Public Class Settings
             zeile = sr.ReadLine
             Do
                 ' A line without a comma, such as a blank one, holds no point.
-                If InStr(zeile, ",") > 0 Then
+                ip1 = InStr(zeile, ",")
+                If ip1 > 0 Then
                     punkte += 1
                     ' Each line is lon,lat with an optional altitude, and without a second comma Mid
                     ' takes the rest of the line. Val stops at the first non-numeric character and
                     ' always reads "." as the decimal point.
-                    ip1 = InStr(zeile, ",")
                     ip2 = InStr(ip1 + 1, zeile, ",")
                     If ip2 < 1 Then ip2 = 99
                     lon = Val(Mid(zeile, 1, ip1 - 1))
