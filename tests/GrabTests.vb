@@ -104,7 +104,11 @@ Public Class GrabTests
             f.MapStart.PerformClick()
             Assert.True(Warte(Function() f.ToManage = Settings.ADDIT And f.TabControl.SelectedIndex = 1, 180))
             f.ZusatzText.Text = "MW" : f.FarbButton3.Checked = True
-            f.AddLeft = 100 : f.AddTop = 50 : f.Map2Preview(1)
+            ' Dragged by 30, 20 from a press inside it, where MapPreview_MouseDown looks for it.
+            f.AddLeft = 70 : f.AddTop = 30 : f.Map2Preview(1)
+            Settings.SetCursorPos(f.Left + 7 + 72, f.Top + 23 + f.MapPreview.Top + 32) : f.MausRunter()
+            Settings.mouse_event(Settings.MOUSEEVENTF_MOVE, 30, 20, 0, 0) : Warte(Function() False, 1) : f.MausRauf()
+            Assert.Equal({100, 50}, {f.AddLeft, f.AddTop})
             Dim datei As String = Path.Combine(Path.GetTempPath(), "osmgrabber-text.png")
             File.Delete(datei)
             Antworte(datei)
