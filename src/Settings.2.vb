@@ -45,8 +45,7 @@ Partial Public Class Settings
             trimmX = Math.Abs(trimmX) + Math.Abs(aTrimmX)
 
             If trimmX > 50 Then trimmX = 50
-            ' The lower limit is applied after the cap, so DRWRT wins if it is above 50.
-            If trimmX < DRWRT Then trimmX = DRWRT
+            If trimmX < 10 Then trimmX = 10
 
             Thread.Sleep(trimmX)
             ' A pointer held at a screen edge never meets its target: Stop must still reach stopit.
@@ -247,8 +246,8 @@ Partial Public Class Settings
 
         RouteDicke.Value = regkey.GetValue("RouteWidth", 5)
         ffmpegpath = regkey.GetValue("ffmpegPath", "")
-        AddTop = regkey.GetValue("AddTop", DRWRT)
-        AddLeft = regkey.GetValue("AddLeft", DRWRT)
+        AddTop = regkey.GetValue("AddTop", 10)
+        AddLeft = regkey.GetValue("AddLeft", 10)
         AddSize = regkey.GetValue("AddSize", 24)
         AddText = regkey.GetValue("AddText", "1")
         AddCol = regkey.GetValue("AddColor", 1)

@@ -179,19 +179,19 @@ Partial Public Class Settings
             Me.TopMost = True
             Application.DoEvents()
             Me.TopMost = False
-            ' -3 locks the form: Resize and the count and start-box handlers return at once while
-            ' ToManage is below -1.
-            ToManage = -3  ' Sperre
+            ' INAKT locks the form: Resize and the count and start-box handlers return at once while
+            ' ToManage is below INIT1.
+            ToManage = INAKT  ' Sperre
             Exit Sub
         End If
 
         MapStart.Enabled = True
-        ToManage = -1
+        ToManage = INIT1
         VideoHeight.SelectedIndex = 3
     End Sub
 
     Private Sub Settings_Resize(sender As Object, e As EventArgs) Handles Me.Resize
-        If ToManage < -1 Then Exit Sub
+        If ToManage < INIT1 Then Exit Sub
         ' This enforces a 550 x 300 minimum. Assigning Width or Height raises Resize again, so the
         ' layout below also runs inside that nested call.
         If Me.Width < 550 Then
@@ -208,7 +208,7 @@ Partial Public Class Settings
         MapPreview.Height = Me.Height - TabControl.Height - 38
         If TabControl.SelectedIndex = 2 Then
             MapBorders("X")
-        ElseIf ToManage = -1 Or ToManage = 0 Then
+        ElseIf ToManage = INIT1 Or ToManage = TUNIX Then
 
             CreatePreview()
         Else
@@ -218,7 +218,7 @@ Partial Public Class Settings
 
 
     Private Sub MapHorzBox_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MapHorzBox.SelectedIndexChanged
-        If ToManage < -1 Then Exit Sub
+        If ToManage < INIT1 Then Exit Sub
         Dim i, HCount As Integer
         If sizing Then Exit Sub
         If AFormat.SelectedIndex > 0 Then
@@ -269,7 +269,7 @@ Partial Public Class Settings
     End Sub
 
     Private Sub MapVertBox_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MapVertBox.SelectedIndexChanged
-        If ToManage < -1 Then Exit Sub
+        If ToManage < INIT1 Then Exit Sub
 
         Dim WCount As Integer
         If sizing Then Exit Sub
@@ -307,7 +307,7 @@ Partial Public Class Settings
     End Sub
 
     Private Sub MapStartBox_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MapStartBox.SelectedIndexChanged
-        If ToManage < -1 Then Exit Sub
+        If ToManage < INIT1 Then Exit Sub
         CreatePreview()
     End Sub
 
@@ -343,14 +343,14 @@ Partial Public Class Settings
 
         Hrz = MapHorzBox.SelectedIndex + 2
         VKarten = MapVertBox.SelectedIndex + 2
-        ' The total is Hrz full netto tiles plus 20 px, which matches LastB = B + 20 on the
-        ' closing tile. Example: Hrz 3 and MapNettoWidth 800 give 2420.
-        KarteWidth = Hrz * MapNettoWidth + 20 ' Ausschnittsbreite festlegen
-        KarteHeight = VKarten * MapNettoHeight + 20
+        ' The total is Hrz full netto tiles plus the overlap ulap, which matches LastB = B + ulap on
+        ' the closing tile. Example: Hrz 3 and MapNettoWidth 800 give 2420.
+        KarteWidth = Hrz * MapNettoWidth + ulap ' Ausschnittsbreite festlegen
+        KarteHeight = VKarten * MapNettoHeight + ulap
         B = MapNettoWidth
-        LastB = B + 20
+        LastB = B + ulap
         H = MapNettoHeight
-        LastH = H + 20
+        LastH = H + ulap
         ' Row 0 holds no tile. It keeps the normal and enlarged tile sizes, and tiles start at row
         ' 1.
         coords(0, 2) = B

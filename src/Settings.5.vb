@@ -6,7 +6,7 @@ Partial Public Class Settings
 
     ''' <summary>
     ''' Captures lpr from the screen and finds the map edges where rows or columns, sampled every
-    ''' DRWRT pixels, stop being one colour.
+    ''' 10 pixels, stop being one colour.
     ''' </summary>
     Public Sub CalcRoute(lpr As Rectangle)
         Dim CleanWidth, CleanHeight, I, J, N, M As Int32
@@ -24,13 +24,13 @@ Partial Public Class Settings
             g.CopyFromScreen(lpr.Left, lpr.Top, 0, 0, bildgröße)
         End Using
 
-        ' The scan moves right until a column differs from its own pixel at row DRWRT somewhere
+        ' The scan moves right until a column differs from its own pixel at row 10 somewhere
         ' from row 20 down. The loop has no bound and needs such a column to exist.
         N = 0
         I = 1
         Do
-            f = datx.GetPixel(I, DRWRT)
-            For J = 20 To CleanHeight - DRWRT Step DRWRT
+            f = datx.GetPixel(I, 10)
+            For J = 20 To CleanHeight - 10 Step 10
                 If f = datx.GetPixel(I, J) Then
                 Else
                     N = I
@@ -43,8 +43,8 @@ Partial Public Class Settings
         N = 0
         I = CleanWidth - 1
         Do
-            f = datx.GetPixel(I, DRWRT)
-            For J = 20 To CleanHeight - DRWRT Step DRWRT
+            f = datx.GetPixel(I, 10)
+            For J = 20 To CleanHeight - 10 Step 10
                 If f = datx.GetPixel(I, J) Then
                 Else
                     N = I
@@ -57,8 +57,8 @@ Partial Public Class Settings
         M = 0
         J = CleanHeight - 1
         Do
-            f = datx.GetPixel(DRWRT, J)
-            For I = 20 To CleanWidth - DRWRT Step DRWRT
+            f = datx.GetPixel(10, J)
+            For I = 20 To CleanWidth - 10 Step 10
                 If f = datx.GetPixel(I, J) Then
                 Else
                     M = J
@@ -73,8 +73,8 @@ Partial Public Class Settings
         J = MapClipTop
         Do
             M = J
-            f = datx.GetPixel(DRWRT, J)
-            For I = 20 To CleanWidth - DRWRT Step DRWRT
+            f = datx.GetPixel(10, J)
+            For I = 20 To CleanWidth - 10 Step 10
                 If f = datx.GetPixel(I, J) Then
                 Else
                     M = 0
@@ -367,8 +367,7 @@ Partial Public Class Settings
             I = Int(d / 60)
             d -= I * 60
             t = LTrim(d)
-            ' DRWRT is 10, so single-digit seconds get a leading zero.
-            If d < DRWRT Then t = "0" + t
+            If d < 10 Then t = "0" + t
             t = LTrim(Str(M)) + " Bilder =" + Str(I) + ":" + t + " (25 fps), Zoom ="
             ' This shows 25/AniZoom² to two decimals: AniZoom 5 gives 1 and AniZoom 2 gives 6.25.
             t += Str(Int(2500 / AniZoom.Value ^ 2 + 0.5) / 100)
