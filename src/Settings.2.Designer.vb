@@ -6,7 +6,7 @@ Partial Class Settings
     Friend WithEvents BrowserTimeOut As System.Windows.Forms.Timer
     Friend WithEvents TabZusatz As System.Windows.Forms.TabPage
     Friend WithEvents FontSizeScroll As System.Windows.Forms.VScrollBar
-    Friend WithEvents rr As System.Windows.Forms.Button
+    Friend WithEvents ZusatzFertig As System.Windows.Forms.Button
     Friend WithEvents ColorPanel As System.Windows.Forms.Panel
     Friend WithEvents FarbButton8 As System.Windows.Forms.RadioButton
     Friend WithEvents FarbButton6 As System.Windows.Forms.RadioButton

@@ -16,15 +16,15 @@ Partial Public Class Settings
 
         ' The start point is read after the optional nudge, so dx and dy count from the nudged
         ' position.
-        Dim immer As Int32 = Control.MousePosition.X
-        Dim punktX As Int32
-        Dim trimmX As Int32
-        Dim aImm As Int32 = Control.MousePosition.Y
-        Dim aPunktX As Int32
-        Dim aTrimmX As Int32
+        Dim istX As Int32 = Control.MousePosition.X
+        Dim zielX As Int32
+        Dim schrittX As Int32
+        Dim istY As Int32 = Control.MousePosition.Y
+        Dim zielY As Int32
+        Dim schrittY As Int32
 
-        punktX = immer + dx
-        aPunktX = aImm + dy
+        zielX = istX + dx
+        zielY = istY + dy
 
         Do
             If stopit Then Exit Sub
@@ -32,30 +32,30 @@ Partial Public Class Settings
             ' Each pass covers an eighth of the remaining distance, so the cursor slows as it
             ' nears the target. For example, 100 px left gives 12.5, which rounds to 12 when
             ' stored in Int32.
-            trimmX = (punktX - immer) / 8
-            aTrimmX = (aPunktX - aImm) / 8
+            schrittX = (zielX - istX) / 8
+            schrittY = (zielY - istY) / 8
             ' Within 8 px the whole remainder is moved at once. Otherwise an eighth would round to
             ' zero and the loop would never get closer.
-            If System.Math.Abs(punktX - immer) < 9 Then trimmX = punktX - immer
-            If System.Math.Abs(aPunktX - aImm) < 9 Then aTrimmX = aPunktX - aImm
+            If System.Math.Abs(zielX - istX) < 9 Then schrittX = zielX - istX
+            If System.Math.Abs(zielY - istY) < 9 Then schrittY = zielY - istY
 
-            mouse_event(MOUSEEVENTF_MOVE, trimmX, aTrimmX, 0, 0)
-            ' trimmX is reused here as the pause in milliseconds: the total of both step sizes, so
+            mouse_event(MOUSEEVENTF_MOVE, schrittX, schrittY, 0, 0)
+            ' schrittX is reused here as the pause in milliseconds: the total of both step sizes, so
             ' larger jumps wait longer.
-            trimmX = Math.Abs(trimmX) + Math.Abs(aTrimmX)
+            schrittX = Math.Abs(schrittX) + Math.Abs(schrittY)
 
-            If trimmX > 50 Then trimmX = 50
-            If trimmX < 10 Then trimmX = 10
+            If schrittX > 50 Then schrittX = 50
+            If schrittX < 10 Then schrittX = 10
 
-            Thread.Sleep(trimmX)
+            Thread.Sleep(schrittX)
             ' A pointer held at a screen edge never meets its target: Stop must still reach stopit.
             Windows.Forms.Application.DoEvents()
 
             ' The real cursor position is read again each pass, so any difference between the
             ' requested and actual move is corrected on the next step.
-            immer = Control.MousePosition.X
-            aImm = Control.MousePosition.Y
-        Loop Until immer = punktX And aImm = aPunktX
+            istX = Control.MousePosition.X
+            istY = Control.MousePosition.Y
+        Loop Until istX = zielX And istY = zielY
         Windows.Forms.Application.DoEvents()
     End Sub
 
@@ -90,7 +90,7 @@ Partial Public Class Settings
         Windows.Forms.Application.DoEvents()
     End Sub
 
-    Private Sub Grabber_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+    Private Sub Settings_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
         ' Mono raises Shown again when the form is made visible inside this handler; it runs once.
         Static gezeigt As Boolean
         If gezeigt Then Exit Sub
@@ -108,7 +108,7 @@ Partial Public Class Settings
         hint.SetToolTip(VideoHeight, "Bildhöhe des Videos")
 
         stopit = False
-        InfoLabel1.Text = "OSMgrabber v0.95"
+        InfoLabel1.Text = ProgName & " " & version
 
         Using g As Graphics = Graphics.FromImage(bm)
             g.Clear(Color.White)
@@ -206,7 +206,7 @@ Partial Public Class Settings
     End Sub
 
     Private Sub RegistryLoad()  'lesen was in der Registry steht
-        Dim ScreenList As Object
+        Dim ScreenList As Screen()
         Dim i As Integer
         ' Start values that the first screen always replaces.
         Dim xrechts As Integer = -99999
@@ -273,7 +273,7 @@ Partial Public Class Settings
         AllScreens(1) = xlinks : AllScreens(2) = xrechts  ' In System für Mehrfachmonitore übernehmen
         AllScreens(3) = yoben : AllScreens(4) = yunten
 
-        Me.Text = "OSMgrabber v0.95"
+        Me.Text = ProgName & " " & version
 
         ' With the default width of 550, TabControl and MapPreview are 535 wide. With Height 300
         ' and TabControl.Height 200, MapPreview gets 62.

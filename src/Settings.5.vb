@@ -87,19 +87,19 @@ Partial Public Class Settings
 
         ' From here the OSMRand fields stop holding scan positions, and DrawRoute subtracts them
         ' from the DieKarte size as margins. Left 100, right 900, MapClipLeft 150 and MapClipRight
-        ' 850 give ym=400, so both become 350. Storing into Int32 rounds half to even, so 400.5
+        ' 850 give xm=400, so both become 350. Storing into Int32 rounds half to even, so 400.5
         ' becomes 400.
-        ym = (OSMRandRight - OSMRandLeft) / 2
+        xm = (OSMRandRight - OSMRandLeft) / 2
         J = MapClipLeft - OSMRandLeft
         I = OSMRandRight - MapClipRight
-        OSMRandLeft = ym - J
-        OSMRandRight = ym - I
+        OSMRandLeft = xm - J
+        OSMRandRight = xm - I
 
-        xm = (OSMRandBottom - OSMRandTop) / 2
+        ym = (OSMRandBottom - OSMRandTop) / 2
         J = MapClipTop - OSMRandTop
         I = OSMRandBottom - MapClipBottom
-        OSMRandTop = xm - J
-        OSMRandBottom = xm - I
+        OSMRandTop = ym - J
+        OSMRandBottom = ym - I
 
     End Sub
 
@@ -130,10 +130,10 @@ Partial Public Class Settings
         End If
 
         sr = File.OpenText(path)
-        maxlat = 180
-        minlon = -180
-        minlat = -180
-        maxlon = 180
+        minlat = 180
+        maxlon = -180
+        maxlat = -180
+        minlon = 180
 
         punkte = 0
         s = LCase(Mid(path, Len(path) - 2))
@@ -162,13 +162,11 @@ Partial Public Class Settings
                     roco(punkte, 0) = lon
                     roco(punkte, 1) = lat
 
-                    ' The names are inverted: maxlon ends as the smallest longitude, minlon as the
-                    ' largest, maxlat as the smallest latitude and minlat as the largest. With no
-                    ' points the ±180 seeds are shown.
-                    If lon < maxlon Then maxlon = lon
-                    If lon > minlon Then minlon = lon
-                    If lat > minlat Then minlat = lat
-                    If lat < maxlat Then maxlat = lat
+                    ' With no points the ±180 seeds are shown.
+                    If lon < minlon Then minlon = lon
+                    If lon > maxlon Then maxlon = lon
+                    If lat > maxlat Then maxlat = lat
+                    If lat < minlat Then minlat = lat
                 End If
                 zeile = sr.ReadLine
             Loop Until zeile = "</coordinates>" Or zeile Is Nothing
@@ -197,10 +195,10 @@ Partial Public Class Settings
                     roco(punkte, 0) = lon
                     roco(punkte, 1) = lat
 
-                    If lon < maxlon Then maxlon = lon
-                    If lon > minlon Then minlon = lon
-                    If lat > minlat Then minlat = lat
-                    If lat < maxlat Then maxlat = lat
+                    If lon < minlon Then minlon = lon
+                    If lon > maxlon Then maxlon = lon
+                    If lat > maxlat Then maxlat = lat
+                    If lat < minlat Then minlat = lat
                 End If
                 zeile = sr.ReadLine
             Loop Until zeile = "</trkseg>" Or zeile Is Nothing
@@ -212,7 +210,7 @@ Partial Public Class Settings
         roco(0, 2) = -9999
 
         sr.Close()
-        s = "N=" + round2(maxlat) + "..." + round2(minlat) + ", W=" + round2(maxlon) + "..." + round2(minlon)
+        s = "N=" + round2(minlat) + "..." + round2(maxlat) + ", W=" + round2(minlon) + "..." + round2(maxlon)
         CoordResult.Text = Str(punkte) + " Punkte, " + s
         ' With a map, the route shows on it at once.
         f = ToManage
@@ -399,7 +397,7 @@ Partial Public Class Settings
     End Sub
 
     Private Sub DrawRoute(wt As Int32)
-        Dim i0, i1, fb, fn, lat, lon, minlat, maxlat, maxlon, calat, calon As Single
+        Dim i0, i1, fb, fn, lat, lon, minlat, maxlat, minlon, maxlon, calat, calon, km As Single
         Dim fv As Color
         Dim th, tv, slon, slat As Double
         Dim tri, tgs, cvi, ip, ipx, ipy, tiefi, zwang, entf As Int32
@@ -424,60 +422,59 @@ Partial Public Class Settings
         If RouteFarbe9.Checked Then fv = RouteFarbe9.BackColor
         If RouteFarbeW.Checked Then fv = RouteFarbeW.BackColor
 
-        minlat = 999
-        maxlat = -999
+        minlon = 999
+        maxlon = -999
         ' MapLoc(i,1) is paired with roco column 0 and the RouteMap width, so it feeds the
         ' horizontal axis. i1 and i0 become the means of the two corners below and above the
         ' midpoint, and a corner exactly on the midpoint counts in neither.
         For i = 1 To 4
-            If MapLoc(i, 1) < minlat Then minlat = MapLoc(i, 1)
-            If MapLoc(i, 1) > maxlat Then maxlat = MapLoc(i, 1)
+            If MapLoc(i, 1) < minlon Then minlon = MapLoc(i, 1)
+            If MapLoc(i, 1) > maxlon Then maxlon = MapLoc(i, 1)
         Next
-        calat = (minlat + maxlat) / 2
+        calon = (minlon + maxlon) / 2
         i1 = 0
         For i = 1 To 4
-            If MapLoc(i, 1) < calat Then i1 += MapLoc(i, 1)
+            If MapLoc(i, 1) < calon Then i1 += MapLoc(i, 1)
         Next
         i0 = 0
         For i = 1 To 4
-            If MapLoc(i, 1) > calat Then i0 += MapLoc(i, 1)
+            If MapLoc(i, 1) > calon Then i0 += MapLoc(i, 1)
         Next
         i1 /= 2
         i0 /= 2
-        ' calat is reused as units per pixel and is negative because i1 < i0. The next two lines
+        ' calon is reused as units per pixel and is negative because i1 < i0. The next two lines
         ' widen both edges by the margin pixels. With i1=10, i0=11, width 1000 and margins of 100,
-        ' calat=-0.00125, i1=9.875 and i0=11.125.
-        calat = (i1 - i0) / (DieKarte.Width - OSMRandLeft - OSMRandRight)
-        i1 += OSMRandLeft * calat
-        i0 -= OSMRandRight * calat
+        ' calon=-0.00125, i1=9.875 and i0=11.125.
+        calon = (i1 - i0) / (DieKarte.Width - OSMRandLeft - OSMRandRight)
+        i1 += OSMRandLeft * calon
+        i0 -= OSMRandRight * calon
 
         ' dcal can only become True in the rebuild block, so the zoom-out marker is drawn only on
         ' calls that rebuild the table.
         dcal = False
-        minlat = -999
-        ' minlat ends as the largest MapLoc(i,0) and maxlon as the smallest. fb and fn are the top
-        ' and bottom means, widened by OSMRandTop and OSMRandBottom.
+        maxlat = -999
+        ' fb and fn are the top and bottom means, widened by OSMRandTop and OSMRandBottom.
         For i = 1 To 4
-            If MapLoc(i, 0) > minlat Then minlat = MapLoc(i, 0)
+            If MapLoc(i, 0) > maxlat Then maxlat = MapLoc(i, 0)
         Next
-        maxlon = 999
+        minlat = 999
         For i = 1 To 4
-            If MapLoc(i, 0) < maxlon Then maxlon = MapLoc(i, 0)
+            If MapLoc(i, 0) < minlat Then minlat = MapLoc(i, 0)
         Next
-        calon = (minlat + maxlon) / 2
+        calat = (maxlat + minlat) / 2
         fb = 0
         For i = 1 To 4
-            If MapLoc(i, 0) > calon Then fb += MapLoc(i, 0)
+            If MapLoc(i, 0) > calat Then fb += MapLoc(i, 0)
         Next
         fn = 0
         For i = 1 To 4
-            If MapLoc(i, 0) < calon Then fn += MapLoc(i, 0)
+            If MapLoc(i, 0) < calat Then fn += MapLoc(i, 0)
         Next
         fb /= 2
         fn /= 2
-        calon = (fb - fn) / (DieKarte.Height - OSMRandTop - OSMRandBottom)
-        fb += OSMRandTop * calon
-        fn -= OSMRandBottom * calon
+        calat = (fb - fn) / (DieKarte.Height - OSMRandTop - OSMRandBottom)
+        fb += OSMRandTop * calat
+        fn -= OSMRandBottom * calat
 
         th = RouteMap.Width / (i0 - i1)
         tv = RouteMap.Height / (fb - fn)
@@ -593,7 +590,7 @@ Partial Public Class Settings
                 lat = lat * Math.PI / 180
                 ' This is the great-circle distance on a 6378.388 km sphere from the map centre
                 ' (i1, fn) to the middle track point.
-                minlat = 6378.388 * Math.Acos((Math.Sin(fn) * Math.Sin(lat)) + (Math.Cos(fn) * Math.Cos(lat) * Math.Cos(lon - i1)))
+                km = 6378.388 * Math.Acos((Math.Sin(fn) * Math.Sin(lat)) + (Math.Cos(fn) * Math.Cos(lat) * Math.Cos(lon - i1)))
                 ipx = RouteMap.Width / 2
                 ipy = RouteMap.Height / 2
                 pmap = New Pen(Brushes.Red, RouteMap.Width / 100)
@@ -601,7 +598,7 @@ Partial Public Class Settings
                 g.DrawLine(pmap, ipx, ipy, cvi, tgs)
                 cvi = RouteMap.Width / 10
                 g.DrawEllipse(pmap, ipx - cvi, ipy - cvi, 2 * cvi, 2 * cvi)
-                g.DrawString(Str(Int(minlat)) + " km", schrift, Brushes.Blue, ipx + cvi, ipy)
+                g.DrawString(Str(Int(km)) + " km", schrift, Brushes.Blue, ipx + cvi, ipy)
                 pmap.Dispose() : schrift.Dispose()
 
             Else
@@ -632,23 +629,23 @@ Partial Public Class Settings
     Private Sub VideoButton_Click(sender As System.Object, e As System.EventArgs) Handles VideoButton.Click
         Dim savevideo As New SaveFileDialog
         Dim i, vi, v1, v2, v3, bilder As Int32
-        Dim g As Bitmap
+        Dim bild As Bitmap
         Dim n, f As String
         Dim rechteck As Rectangle
-        Dim word As String
-        Dim viderfirst, videht As Int32
+        Dim bitrate As String
+        Dim videobreite, videohoehe As Int32
         Dim zwischenziel As String
         Dim zoomf As Single
-        Dim ruk As OpenFileDialog
+        Dim ffmpegwahl As OpenFileDialog
 
         ' Comparing with "!" catches an unset path or one starting with a space or control
         ' character. The dialog repeats until an existing file is chosen, and Cancel leaves the
         ' handler.
         While ffmpegpath < "!" Or Not File.Exists(ffmpegpath)
-            ruk = New OpenFileDialog
-            ruk.FileName = "ffmpeg.exe"
-            ruk.Filter = "exe|*.exe"
-            If ruk.ShowDialog = System.Windows.Forms.DialogResult.OK Then ffmpegpath = ruk.FileName Else Exit Sub
+            ffmpegwahl = New OpenFileDialog
+            ffmpegwahl.FileName = "ffmpeg.exe"
+            ffmpegwahl.Filter = "exe|*.exe"
+            If ffmpegwahl.ShowDialog = System.Windows.Forms.DialogResult.OK Then ffmpegpath = ffmpegwahl.FileName Else Exit Sub
         End While
         savevideo.RestoreDirectory = True
         savevideo.Filter = "mp4|*.mp4|wmv|*.wmv"
@@ -670,17 +667,17 @@ Partial Public Class Settings
         ' rebuild it during export. A stale table keeps its mark and is rebuilt by DrawRoute(1).
         If roco(0, 2) > -9000 Then roco(0, 2) = vi
         zoomf = 25 / AniZoom.Value ^ 2
-        videht = Val(VideoHeight.SelectedItem)
-        If VideoFormat1.Checked Then viderfirst = videht * 4 / 3 Else viderfirst = videht * 16 / 9
+        videohoehe = Val(VideoHeight.SelectedItem)
+        If VideoFormat1.Checked Then videobreite = videohoehe * 4 / 3 Else videobreite = videohoehe * 16 / 9
         ' Str adds a leading space, so " -y -b" yields "-b 3360k " for a 720-high 4:3 video
         ' ((720+960)*2).
-        word = Str((videht + viderfirst) * 2) + "k "
-        rechteck = New Rectangle(0, 0, viderfirst, videht)
-        g = New Bitmap(viderfirst, videht)
+        bitrate = Str((videohoehe + videobreite) * 2) + "k "
+        rechteck = New Rectangle(0, 0, videobreite, videohoehe)
+        bild = New Bitmap(videobreite, videohoehe)
         ' This is the crop size in map pixels. With AniZoom 2, zoomf is 6.25 and a 720-high frame
         ' samples 115 map rows.
-        videht = videht / zoomf
-        viderfirst = viderfirst / zoomf
+        videohoehe = videohoehe / zoomf
+        videobreite = videobreite / zoomf
         bilder = roco(0, 0) * 2 * AniDauer.Value / 100
         DrawRoute(1)
         vi = roco(0, 2)
@@ -697,12 +694,12 @@ Partial Public Class Settings
                 u.DrawImage(RouteMap, 0, 0)
                 u.Flush()
             End Using
-            Using u As Graphics = Graphics.FromImage(g)
+            Using u As Graphics = Graphics.FromImage(bild)
                 ' The crop is centred on the smoothed position, so the view follows the black
                 ' route.
-                v2 = roco(v1, 4) - viderfirst / 2
-                v3 = roco(v1, 5) - videht / 2
-                Dim ursprungsrechteck As New Rectangle(v2, v3, viderfirst, videht)
+                v2 = roco(v1, 4) - videobreite / 2
+                v3 = roco(v1, 5) - videohoehe / 2
+                Dim ursprungsrechteck As New Rectangle(v2, v3, videobreite, videohoehe)
                 u.DrawImage(DieKarte, rechteck, ursprungsrechteck, GraphicsUnit.Pixel)
             End Using
             Application.DoEvents()
@@ -711,12 +708,12 @@ Partial Public Class Settings
             ' 999999 only the last six digits survive.
             zwischenziel = "000000" + LTrim(Str(i))
             zwischenziel = f + "frame" + zwischenziel.Substring(Len(zwischenziel) - 6) + ".png"
-            g.Save(zwischenziel)
+            bild.Save(zwischenziel)
         Next
-        g.Dispose()
+        bild.Dispose()
 
         zwischenziel = """" + ffmpegpath + """" + " -r 25 -f image2 -i " + """" + f + "frame%06d.png" + """"
-        zwischenziel += " -y -b" + word + """" + n + """"
+        zwischenziel += " -y -b" + bitrate + """" + n + """"
 
         ' Wait is True, so the frames are deleted only after the encoder exits.
         Shell(zwischenziel, AppWinStyle.NormalFocus, True)

@@ -12,7 +12,7 @@ Partial Class Settings
         Me.BrowserTimeOut = New System.Windows.Forms.Timer(Me.components)
         Me.TabZusatz = New System.Windows.Forms.TabPage()
         Me.FontSizeScroll = New System.Windows.Forms.VScrollBar()
-        Me.rr = New System.Windows.Forms.Button()
+        Me.ZusatzFertig = New System.Windows.Forms.Button()
         Me.ColorPanel = New System.Windows.Forms.Panel()
         Me.FarbButton8 = New System.Windows.Forms.RadioButton()
         Me.FarbButton6 = New System.Windows.Forms.RadioButton()
@@ -159,7 +159,7 @@ Partial Class Settings
         'TabZusatz
         '
         Me.TabZusatz.Controls.Add(Me.FontSizeScroll)
-        Me.TabZusatz.Controls.Add(Me.rr)
+        Me.TabZusatz.Controls.Add(Me.ZusatzFertig)
         Me.TabZusatz.Controls.Add(Me.ColorPanel)
         Me.TabZusatz.Controls.Add(Me.FontPanel)
         Me.TabZusatz.Controls.Add(Me.ZusatzText)
@@ -180,15 +180,15 @@ Partial Class Settings
         Me.FontSizeScroll.TabIndex = 7
         Me.FontSizeScroll.Value = 20
         '
-        'rr
+        'ZusatzFertig
         '
-        Me.rr.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.rr.Location = New System.Drawing.Point(4, 55)
-        Me.rr.Name = "rr"
-        Me.rr.Size = New System.Drawing.Size(126, 45)
-        Me.rr.TabIndex = 6
-        Me.rr.Text = "Fertig"
-        Me.rr.UseVisualStyleBackColor = True
+        Me.ZusatzFertig.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.ZusatzFertig.Location = New System.Drawing.Point(4, 55)
+        Me.ZusatzFertig.Name = "ZusatzFertig"
+        Me.ZusatzFertig.Size = New System.Drawing.Size(126, 45)
+        Me.ZusatzFertig.TabIndex = 6
+        Me.ZusatzFertig.Text = "Fertig"
+        Me.ZusatzFertig.UseVisualStyleBackColor = True
         '
         'ColorPanel
         '

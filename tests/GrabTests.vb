@@ -112,7 +112,7 @@ Public Class GrabTests
             Dim datei As String = Path.Combine(Path.GetTempPath(), "osmgrabber-text.png")
             File.Delete(datei)
             Antworte(datei)
-            f.rr.PerformClick()
+            f.ZusatzFertig.PerformClick()
             Assert.True(Warte(Function() f.mapexists, 30))
             Dim karte As New Bitmap(datei)
             Dim rahmen As New RectangleF(100 / f.MapPrefFk, 50 / f.MapPrefFk, f.AddWi / f.MapPrefFk, f.AddHi / f.MapPrefFk)
