@@ -74,10 +74,8 @@ Partial Public Class Settings
     End Function
 
     Public Sub ReadVars()
-        Dim Status As Integer
         Dim WinPosi As Rectangle
         Dim i As Integer = 0
-        Dim re As Long = 0
         ExtHwnd = GetForegroundWindow()
         ' GetWindow with 0 (GW_HWNDFIRST) returns the topmost window at the foreground window's
         ' Z-order level. With 2 (GW_HWNDNEXT) the loop walks downwards, and a zero handle ends the
@@ -86,7 +84,7 @@ Partial Public Class Settings
         i = 1
         While i > 0
             Dim title As String = Space(255)
-            Status = GetWindowText(ExtHwnd, title, 255)
+            GetWindowText(ExtHwnd, title, 255)
             ' GetWindowRect fills a RECT (left, top, right, bottom) into the Rectangle's four
             ' fields, so WinPosi.Width and WinPosi.Height hold the right and bottom screen
             ' coordinates, not the size.
@@ -105,9 +103,8 @@ Partial Public Class Settings
                 i = -1
             Else
                 ExtHwnd = GetWindow(ExtHwnd, 2)
-                re = ExtHwnd
 
-                If re = 0 Then
+                If ExtHwnd = IntPtr.Zero Then
                     i = 0
                 End If
             End If

@@ -118,7 +118,7 @@ Partial Public Class Settings
         Dim path As String
         Dim sr As StreamReader
         Dim zeile, s As String
-        Dim lat, lon, minlat, maxlat, minlon, maxlon, i As Double
+        Dim lat, lon, minlat, maxlat, minlon, maxlon As Double
         Dim ip1, ip2, punkte, f As Int32
 
         CoordResult.Text = Str(punkte) + ""
@@ -680,7 +680,6 @@ Partial Public Class Settings
         videobreite = videobreite / zoomf
         bilder = roco(0, 0) * 2 * AniDauer.Value / 100
         DrawRoute(1)
-        vi = roco(0, 2)
         For i = 1 To bilder
             VideoResult.Text = Str(Int(100 * i / bilder)) + "% fertig"
             Application.DoEvents()
@@ -718,7 +717,6 @@ Partial Public Class Settings
         ' Wait is True, so the frames are deleted only after the encoder exits.
         Shell(zwischenziel, AppWinStyle.NormalFocus, True)
 
-        vi = Int((AniDelay.Value ^ 2 * 10 + 2) / 2)
         zwischenziel = f + "frame*.png"
         ' This removes every frame*.png in the output folder, including files this export did not
         ' write.
