@@ -112,7 +112,7 @@ Partial Public Class Settings
 
         If i = 0 Then
             Me.Visible = False
-            Dim msg As String = "Kein Fenster namens " & Chr(34) & "OpenStreetMap" & Chr(34) & " ist offen!" & Chr(13)
+            Dim msg As String = "Kein Fenster namens " & Chr(34) & solltitel & Chr(34) & " ist offen!" & Chr(13)
             msg &= Chr(13) & "Vor dem Start des OSMgrabbers muss ein Browser mit OpenStreetMap"
             msg &= Chr(13) & "geöffnet werden, er muss vollständig auf dem Bildschirm sichtbar sein!" & Chr(13)
             msg &= Chr(13) & "Jetzt OpenStreetMap im Standardbrowser öffnen?"
